@@ -157,12 +157,13 @@ Public Class Form1
         Dim ts(0 To 5) As Double
         Dim BL() As Integer
         ReDim BL(0 To M - 1)
+        LC = 1
         For i = 0 To M - 1
             y.Geometry.GetNodeList(BL)
             objWorkSheet.Cells(i + 2, 1) = BL(i)
 
             For r = 0 To 5
-                y.Output.GetSupportReactions(i + 2, LC, ts)
+                y.Output.GetSupportReactions(BL(i), LC, ts)
 
                 objWorkSheet.Cells(i + 2, r + 2) = ts(r)
 
@@ -204,12 +205,13 @@ Public Class Form1
         Dim ts(0 To 5) As Double
         Dim BL() As Integer
         ReDim BL(0 To M - 1)
+        LC = 1
         For i = 0 To M - 1
             po.Geometry.GetNodeList(BL)
             objWorkSheet.Cells(i + 2, 1) = BL(i)
 
             For r = 0 To 5
-                po.Output.GetNodeDisplacements(i + 2, LC, ts)
+                po.Output.GetNodeDisplacements(BL(i), LC, ts)
 
                 objWorkSheet.Cells(i + 2, r + 2) = ts(r)
 
@@ -327,7 +329,7 @@ Public Class Form1
         Dim BL() As Integer
         ReDim BL(0 To M - 1)
         For i = 0 To M - 1
-            po.Geometry.GetNodeList(BL)
+            po.Geometry.GetSelectedNodes(BL, 1)
             objWorkSheet.Cells(i + 2, 1) = BL(i)
 
         Next

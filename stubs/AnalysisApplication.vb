@@ -63,9 +63,8 @@ Namespace Stubs
             Return nodes.Count
         End Function
 
-        ''' <summary>The node numbers in file order, as many as the list holds.</summary>
         Public Sub GetNodeList(list As Integer())
-            nodes.CopyTo(0, list, 0, Math.Min(nodes.Count, list.Length))
+            nodes.CopyTo(list)
         End Sub
 
         Public Sub GetNodeCoordinates(node As Integer, ByRef x As Double, ByRef y As Double, ByRef z As Double)
@@ -99,6 +98,11 @@ Namespace Stubs
         ''' <summary>The selected member numbers, always in ascending order.</summary>
         Public Sub GetSelectedBeams(list As Integer(), sorted As Integer)
             selectedMembers.OrderBy(Function(m) m).ToList().CopyTo(list)
+        End Sub
+
+        ''' <summary>The selected node numbers, always in ascending order.</summary>
+        Public Sub GetSelectedNodes(list As Integer(), sorted As Integer)
+            selectedNodes.OrderBy(Function(n) n).ToList().CopyTo(list)
         End Sub
 
         ''' <summary>With no argument, as Form1 calls it: the number of selected nodes.</summary>
