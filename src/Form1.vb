@@ -323,7 +323,7 @@ Public Class Form1
 
         po = GetObject(, "StaadPro.OpenSTAAD")
         Dim M, n, i, LC, pr, r As Integer
-        M = po.Geometry.SelectNode
+        M = po.Geometry.GetNoOfSelectedNodes
         Dim rr, sr, ch As String
         Dim ts(0 To 5) As Double
         Dim BL() As Integer

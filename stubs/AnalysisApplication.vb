@@ -105,8 +105,7 @@ Namespace Stubs
             selectedNodes.OrderBy(Function(n) n).ToList().CopyTo(list)
         End Sub
 
-        ''' <summary>With no argument, as Form1 calls it: the number of selected nodes.</summary>
-        Public Function SelectNode() As Integer
+        Public Function GetNoOfSelectedNodes() As Integer
             Return selectedNodes.Count
         End Function
 
