@@ -198,7 +198,7 @@ Public Class Form1
 
         po = GetObject(, "StaadPro.OpenSTAAD")
         Dim M, n, i, LC, pr, r As Integer
-        M = po.Geometry.GetNodeCount
+        M = po.Geometry.GetNoOfSelectedNodes
         Dim rr, sr, ch As String
         ' Same mapping as the headers: ts(0) goes to column 2, DISPLACEMENT X, and ts(5) to column
         ' 7, ROTATION Z.
@@ -207,7 +207,7 @@ Public Class Form1
         ReDim BL(0 To M - 1)
         LC = 1
         For i = 0 To M - 1
-            po.Geometry.GetNodeList(BL)
+            po.Geometry.GetSelectedNodes(BL, 1)
             objWorkSheet.Cells(i + 2, 1) = BL(i)
 
             For r = 0 To 5
