@@ -223,12 +223,12 @@ Public Class Form1
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         Dim do1 As Object
         Dim Objexcel As Excel.Application
-        Dim ObjWorkExcel As Excel.Workbook
+        Dim ObjWorkBook As Excel.Workbook
         Dim Objwork As Excel.Worksheet
         Objexcel = CreateObject("Excel.Application")
         Objexcel.Visible = True
-        ObjWorkExcel = Objexcel.Workbooks.Add
-        Objwork = ObjWorkExcel.ActiveSheet
+        ObjWorkBook = Objexcel.Workbooks.Add
+        Objwork = ObjWorkBook.ActiveSheet
 
         do1 = GetObject(, "StaadPro.OpenSTAAD")
         Dim nj As Integer
@@ -236,8 +236,8 @@ Public Class Form1
         Dim i As Integer
         Dim MinX, MinY, MinZ, MaxX, MaxY, MaxZ As Double
         Dim mg As Integer
-        Dim Mem1, Mem2, Mem3 As Double
-        Dim mm1, mm2, mm3, Mem4, Mem5, Mem6, Mem7 As Double
+        Dim StartX, StartY, StartZ As Double
+        Dim mm1, mm2, mm3, EndX, EndY, EndZ, Mem7 As Double
         nj = do1.Geometry.GetNodeCount()
         Dim MG1 As Double
         Dim Nodes(1000) As Integer
@@ -274,17 +274,17 @@ Public Class Form1
             ' The start and end node numbers come back through the two ByRef arguments and feed
             ' the two coordinate lookups below.
             do1.Geometry.GetMemberIncidence(beamnumber, STARTNODE, ENDNODE)
-            do1.Geometry.GetNodeCoordinates(STARTNODE, Mem1, Mem2, Mem3)
-            do1.Geometry.GetNodeCoordinates(ENDNODE, Mem4, Mem5, Mem6)
+            do1.Geometry.GetNodeCoordinates(STARTNODE, StartX, StartY, StartZ)
+            do1.Geometry.GetNodeCoordinates(ENDNODE, EndX, EndY, EndZ)
 
             ' Columns 2 to 4 hold the start node X, Y, Z and columns 5 to 7 the end node, matching
             ' the header row.
-            Objwork.Cells(i + 1, 2) = Mem1
-            Objwork.Cells(i + 1, 3) = Mem2
-            Objwork.Cells(i + 1, 4) = Mem3
-            Objwork.Cells(i + 1, 5) = Mem4
-            Objwork.Cells(i + 1, 6) = Mem5
-            Objwork.Cells(i + 1, 7) = Mem6
+            Objwork.Cells(i + 1, 2) = StartX
+            Objwork.Cells(i + 1, 3) = StartY
+            Objwork.Cells(i + 1, 4) = StartZ
+            Objwork.Cells(i + 1, 5) = EndX
+            Objwork.Cells(i + 1, 6) = EndY
+            Objwork.Cells(i + 1, 7) = EndZ
             do1.Output.GetMemberSteelDesignRatio(beamnumber, tr)
 
             Objwork.Cells(i + 1, 10) = tr
