@@ -155,15 +155,15 @@ Public Class Form1
         ' The six slots fill columns 2 to 7 in header order: ts(r) goes to column r + 2, so ts(0)
         ' lands under FORCE X and ts(5) under MOMENT Z.
         Dim ts(0 To 5) As Double
-        Dim BL() As Integer
-        ReDim BL(0 To M - 1)
+        Dim NL() As Integer
+        ReDim NL(0 To M - 1)
         LC = 1
         For i = 0 To M - 1
-            y.Geometry.GetNodeList(BL)
-            objWorkSheet.Cells(i + 2, 1) = BL(i)
+            y.Geometry.GetNodeList(NL)
+            objWorkSheet.Cells(i + 2, 1) = NL(i)
 
             For r = 0 To 5
-                y.Output.GetSupportReactions(BL(i), LC, ts)
+                y.Output.GetSupportReactions(NL(i), LC, ts)
 
                 objWorkSheet.Cells(i + 2, r + 2) = ts(r)
 
@@ -203,15 +203,15 @@ Public Class Form1
         ' Same mapping as the headers: ts(0) goes to column 2, DISPLACEMENT X, and ts(5) to column
         ' 7, ROTATION Z.
         Dim ts(0 To 5) As Double
-        Dim BL() As Integer
-        ReDim BL(0 To M - 1)
+        Dim NL() As Integer
+        ReDim NL(0 To M - 1)
         LC = 1
         For i = 0 To M - 1
-            po.Geometry.GetSelectedNodes(BL, 1)
-            objWorkSheet.Cells(i + 2, 1) = BL(i)
+            po.Geometry.GetSelectedNodes(NL, 1)
+            objWorkSheet.Cells(i + 2, 1) = NL(i)
 
             For r = 0 To 5
-                po.Output.GetNodeDisplacements(BL(i), LC, ts)
+                po.Output.GetNodeDisplacements(NL(i), LC, ts)
 
                 objWorkSheet.Cells(i + 2, r + 2) = ts(r)
 
@@ -326,11 +326,11 @@ Public Class Form1
         M = po.Geometry.GetNoOfSelectedNodes
         Dim rr, sr, ch As String
         Dim ts(0 To 5) As Double
-        Dim BL() As Integer
-        ReDim BL(0 To M - 1)
+        Dim NL() As Integer
+        ReDim NL(0 To M - 1)
         For i = 0 To M - 1
-            po.Geometry.GetSelectedNodes(BL, 1)
-            objWorkSheet.Cells(i + 2, 1) = BL(i)
+            po.Geometry.GetSelectedNodes(NL, 1)
+            objWorkSheet.Cells(i + 2, 1) = NL(i)
 
         Next
     End Sub
